@@ -20,4 +20,7 @@ Partial Public Class F_全件集計
         ' Requires an owner form; without one, Owner is Nothing and this throws.
         TxtPName.Text = Me.Owner.Name
     End Sub
+
+    Private Sub 集計種別について_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    End Sub
 End Class

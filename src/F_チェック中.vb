@@ -1,0 +1,3 @@
+Public Class F_チェック中
+
+End Class

@@ -1,0 +1,3 @@
+Public Class F_検索
+
+End Class

@@ -1,0 +1,3 @@
+Public Class F_集計中
+
+End Class
