@@ -87,6 +87,7 @@ Public Class F_チェックファイルパス
 
         OpenFD.Multiselect = True
         If OpenFD.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            ChDir(System.IO.Path.GetDirectoryName(OpenFD.FileName))
             Me.様式フォルダラベル.Text = CurDir()
             I = Me.様式リスト.Items.Count
             Dim txt As String
@@ -96,9 +97,8 @@ Public Class F_チェックファイルパス
                     ' dialog changes it unless RestoreDirectory is set.
                     .Items.Add(CurDir(), I)
                     filePath = txt
-                    ' Keeps the text after the last backslash, e.g. "C:\a\b.xls" gives "b.xls";
-                    ' with no backslash the whole path is kept.
-                    fileName = Mid(filePath, InStrRev(filePath, "\") + 1, Len(filePath))
+                    ' Keeps the text after the last path separator, e.g. "C:\a\b.xls" gives "b.xls".
+                    fileName = Mid(filePath, InStrRev(filePath, System.IO.Path.DirectorySeparatorChar) + 1, Len(filePath))
                     .Items(I).SubItems.Add(fileName)
                 End With
                 I = I + 1

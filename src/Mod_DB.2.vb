@@ -72,10 +72,10 @@ Partial Module Mod_DB
                 ElseIf KANRINO_wk = K_KANRINO Then
                     ' This number was already answered in an earlier call. The choice left in
                     ' iUwagaki is reused and no dialog is shown, so a run of calls for the same
-                    ' number asks the user only once. Unlike the dialog branch, this branch never
-                    ' jumps to FIN, so every reused value reaches the field assignments and
-                    ' RS.Update.
+                    ' number asks the user only once. As in the dialog branch, 4 and 5 jump to
+                    ' FIN without writing.
                     w_sw = iUwagaki
+                    If (iUwagaki = 4) Or (iUwagaki = 5) Then GoTo FIN
                 Else
                     ' This is recorded before the dialog opens. Whatever the user picks, the next
                     ' call with this number takes the reuse branch above.

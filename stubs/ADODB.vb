@@ -1,6 +1,5 @@
 ' Stand-in for Microsoft ActiveX Data Objects (ADODB) over Mono.Data.Sqlite: the program's Jet
 ' database is a SQLite file. Only the members that the program calls.
-Imports System.Collections.Generic
 Imports System.Text.RegularExpressions
 Imports Mono.Data.Sqlite
 

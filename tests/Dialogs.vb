@@ -25,6 +25,18 @@ Public Class Dialogs
         Return Function(f) If(TypeOf f Is T, Sub() act(CType(f, T)), Nothing)
     End Function
 
+    ' Mono's file dialog: the folder typed into its file name box and opened, then the names, then
+    ' its button (Open, Save) pressed.
+    Public Shared Function Files(ByVal folder As String, ByVal names As String, ByVal button As String) As Func(Of Form, Action)
+        Return Function(f) If(f.GetType().Name = "DialogForm", Sub()
+                                                                 Dim box As ComboBox = f.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                                                                 box.Text = folder
+                                                                 Click(f, button)
+                                                                 box.Text = names
+                                                                 Click(f, button)
+                                                             End Sub, Nothing)
+    End Function
+
     Public Shared Function Click(ByVal f As Control, ByVal text As String) As Boolean
         For Each c As Control In f.Controls
             If c.Text = text AndAlso TypeOf c Is Button Then

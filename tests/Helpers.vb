@@ -1,4 +1,5 @@
 Imports Mono.Data.Sqlite
+Imports NPOI.HSSF.UserModel
 
 <Assembly: Apartment(Threading.ApartmentState.STA)>
 
@@ -14,6 +15,23 @@ Module Helpers
         sRegPath = dir
         Return dir
     End Function
+
+    ' A 様式 workbook: sheet names, each followed by its item names and values in turn.
+    Public Sub MakeWorkbook(ByVal path As String, ParamArray sheets() As Object)
+        Dim book As New HSSFWorkbook()
+        For i As Integer = 0 To sheets.Length - 1 Step 2
+            Dim sheet = book.CreateSheet(CStr(sheets(i)))
+            Dim items() As Object = sheets(i + 1)
+            For j As Integer = 0 To items.Length - 1 Step 2
+                Dim row = sheet.CreateRow(j \ 2)
+                row.CreateCell(0).SetCellValue(CStr(items(j)))
+                If TypeOf items(j + 1) Is String Then row.CreateCell(1).SetCellValue(CStr(items(j + 1))) Else row.CreateCell(1).SetCellValue(CDbl(items(j + 1)))
+            Next
+        Next
+        Using f As IO.FileStream = IO.File.Create(path)
+            book.Write(f)
+        End Using
+    End Sub
 
     Public Function Db(ByVal dir As String) As String
         Return IO.Path.Combine(dir, sDBName)
