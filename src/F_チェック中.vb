@@ -25,8 +25,12 @@ Public Class F_チェック中
             If bCheck_Canceled = False Then
                 ファイル名.Text = 様式リスト.Items(i).SubItems(0).Text & "\" & 様式リスト.Items(i).SubItems(1).Text
                 Application.DoEvents()
-                Chk_Yousiki(xlApp, 様式リスト.Items(i).SubItems(0).Text, 様式リスト.Items(i).SubItems(1).Text, aRows(i))
-                進行状況.Value = i + 1
+                If iRegKind = 0 Then
+                    Chk_Yousiki(xlApp, 様式リスト.Items(i).SubItems(0).Text, 様式リスト.Items(i).SubItems(1).Text, aRows(i))
+                    進行状況.Value = i + 1
+                Else
+                    Merge_MDB(様式リスト.Items(i).SubItems(0).Text, 様式リスト.Items(i).SubItems(1).Text, aRows(i))
+                End If
             End If
         Next
         xlApp.Quit()
@@ -122,6 +126,81 @@ Public Class F_チェック中
                 aRows.Add({sFolder, sFile, "", "", "データベースへの登録に失敗しました", ""})
                 iNGCnt += 1
         End Select
+    End Sub
+
+    ' データ統合: every site of the chosen database goes into sRegPath's database.
+    Private Sub Merge_MDB(ByVal sFolder As String, ByVal sFile As String, ByVal aRows As List(Of String()))
+        Dim sourceDB As String = sFolder & "\" & sFile
+        Dim destDB As String = sRegPath & "\" & sDBName
+        Dim objDB As New ADODB.Connection
+        Dim objRs As New ADODB.Recordset
+        Dim aSites As New List(Of String())
+        Dim sTable As String
+        Dim iRet As Integer
+        Dim sComment As String
+
+        If Chk_MDBFile(sourceDB) = False Then
+            aRows.Add({sFolder, sFile, "", "", "", "", "統合できるデータベースではありません"})
+            iNGCnt += 1
+            Exit Sub
+        End If
+        進行状況.Value = 0
+        進行状況.Maximum = Get_MDBRecCnt(sourceDB)
+
+        objDB.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & sourceDB & ";Jet OLEDB:Engine Type=5;")
+        For Each sTable In {"G_箇所別１", "G_箇所別２"}
+            objRs.Open("select KANRINO, KIKAN_N, KIKAN_N2 from " & sTable, objDB, 1, 3)
+            Do Until objRs.EOF
+                aSites.Add({sTable, objRs.Fields("KANRINO").Value & "", objRs.Fields("KIKAN_N").Value & "", objRs.Fields("KIKAN_N2").Value & ""})
+                objRs.MoveNext()
+            Loop
+            objRs.Close()
+        Next
+        objDB.Close()
+
+        For Each aSite As String() In aSites
+            If bCheck_Canceled = True Then Exit For
+            K_KANRINO = aSite(1)
+            K_KIKAN_N = aSite(2)
+            K_KIKAN_N2 = aSite(3)
+            K_KANRINO_4_10 = Mid(K_KANRINO, 4, 7)
+            Try
+                iRet = Import_Table(sourceDB, destDB, aSite(0), K_KANRINO, False, "")
+                If iRet = 1 Or iRet = 2 Then
+                    For Each sTable In {"G_落石崩壊", "G_岩石崩壊", "G_地すべり", "G_雪崩", "G_土石流", "G_盛土", "G_擁壁", "G_橋梁基礎", "G_地吹雪", "G_被災１", "G_被災２"}
+                        Select Case Import_Table(sourceDB, destDB, sTable, aSite(1), True, "")
+                            Case 0
+                                iRet = 0
+                            Case 5
+                                iRet = 5
+                        End Select
+                        If iRet = 0 Or iRet = 5 Then Exit For
+                    Next
+                End If
+                If iRet = 1 Or iRet = 2 Then
+                    If Import_Table(sourceDB, destDB, "T_登録ファイル", aSite(1), False, sFolder) = 0 Then iRet = 0
+                End If
+            Catch ex As Exception
+                iRet = 0
+            End Try
+
+            Select Case iRet
+                Case 1, 2
+                    sComment = If(iRet = 1, "統合しました", "上書きしました")
+                    iOKCnt += 1
+                Case 4
+                    sComment = "統合しませんでした"
+                Case 5
+                    sComment = "統合を中止しました"
+                    bCheck_Canceled = True
+                Case Else
+                    sComment = "統合に失敗しました"
+                    iNGCnt += 1
+            End Select
+            aRows.Add({sFolder, sFile, aSite(2), aSite(3), Mid(aSite(1), 4, 7), aSite(1), sComment})
+            進行状況.Value += 1
+            Application.DoEvents()
+        Next
     End Sub
 
     Private Function Get_Sheet(ByVal xlBook As Excel.Workbook, ByVal sName As String) As Excel.Worksheet

@@ -115,7 +115,9 @@ Partial Module Mod_DB
 
                             ' Reuses the answer already given for this sourceKanriNo, whether it
                             ' came from an earlier row or from an earlier call for another table.
+                            ' As with the dialog's answer, 4 and 5 write nothing.
                             intGr = Mod_Public.iUwagaki     '管理No. が同一の時
+                            If Mod_Public.iUwagaki = 4 Or Mod_Public.iUwagaki = 5 Then GoTo conti
                         Else
 
                             ' Setting KANRINO_wk before ShowDialog sends every later row in this

@@ -1,33 +1,6 @@
 ' 様式チェック／登録: F_チェックファイルパス, F_チェック中 and F_エラーリスト.
 Public Class CheckTests
 
-    Private Function Site(ByVal kanriNo As String, ByVal rosenmei As String) As Object()
-        Return {"箇所別", New Object() {"KANRINO", kanriNo, "KIKAN_N", "北海道", "KIKAN_N2", "札幌土木", "ROSENMEI", rosenmei, "IDO3", 12.5},
-                "安定度調査", New Object() {"RENBAN", 1, "SOUGO", 55},
-                "被災履歴", New Object() {"RENBAN", 1, "SAIGAISYU", "落石"}}
-    End Function
-
-    ' F_チェック中 run on the files as 参照 lists them; its rows for each file.
-    Private Function Check(ByVal folder As String, ByVal files() As String, ParamArray answers() As Func(Of Form, Action)) As List(Of String)
-        Dim owner As New F_チェックファイルパス
-        iRegKind = 0
-        owner.Show()
-        For Each file As String In files
-            owner.様式リスト.Items.Add(folder).SubItems.Add(file)
-        Next
-        Using d As New Dialogs(answers), f As New F_チェック中
-            f.ShowDialog(owner)
-        End Using
-        owner.Close()
-        Dim rows As New List(Of String)
-        For i As Integer = 0 To files.Length - 1
-            For j As Integer = 0 To iErr_idx_Max
-                If aErrMsg(i)(j, 0) <> "" Then rows.Add(String.Join("|", Enumerable.Range(2, 4).Select(Function(k) aErrMsg(i)(j, k))))
-            Next
-        Next
-        Return rows
-    End Function
-
     <Test>
     Public Sub CheckingRegistersGoodWorkbooksAndListsTheErrors()
         Dim dir As String = NewDataFolder()
@@ -80,7 +53,7 @@ Public Class CheckTests
         MakeWorkbook(IO.Path.Combine(dir, "nokanri.xls"), "箇所別", New Object() {"ROSENMEI", "国道5号"})
         MakeWorkbook(IO.Path.Combine(dir, "kind.xls"), "箇所別", New Object() {"KANRINO", "1112345670001"})
         MakeWorkbook(IO.Path.Combine(dir, "items.xls"), "箇所別", New Object() {"KANRINO", "0112345670001"}, "安定度調査", New Object() {"G1", "三", "ROSENMEI", "x"}, "被災履歴", New Object() {"NEN", "x"})
-        Dim rows As List(Of String) = Check(dir, {"text.xls", "nosheet.xls", "nokanri.xls", "kind.xls", "items.xls"})
+        Dim rows As List(Of String) = CheckFiles(0, dir, {"text.xls", "nosheet.xls", "nokanri.xls", "kind.xls", "items.xls"})
         Assert.That(rows, [Is].EqualTo({"||ファイルを開けません|", "箇所別||シートがありません|", "箇所別|KANRINO|入力されていません|",
                                         "箇所別|KANRINO|災害種別が正しくありません|1112345670001", "安定度調査|G1|数値を入力してください|三",
                                         "安定度調査|ROSENMEI|項目名が正しくありません|", "被災履歴|NEN|数値を入力してください|x"}))
@@ -94,19 +67,19 @@ Public Class CheckTests
         MakeWorkbook(IO.Path.Combine(dir, "a.xls"), Site("0112345670001", "国道5号"))
         MakeWorkbook(IO.Path.Combine(dir, "b.xls"), Site("0112345670001", "国道6号"))
         MakeWorkbook(IO.Path.Combine(dir, "c.xls"), Site("0112345670003", "国道7号"))
-        Assert.That(Check(dir, {"a.xls", "c.xls"}), [Is].EqualTo({"－|||登録しました", "－|||登録しました"}))
+        Assert.That(CheckFiles(0, dir, {"a.xls", "c.xls"}), [Is].EqualTo({"－|||登録しました", "－|||登録しました"}))
         Dim shown As String = ""
         Dim answer = Function(button As String) Dialogs.Answer(Of F_上書き確認)(Sub(f)
                                                                                shown = f.管理コード.Text & f.管理機関名_上段.Text & f.管理機関名_下段.Text & f.管理機関コード.Text
                                                                                Dialogs.Click(f, button)
                                                                            End Sub)
         ' いいえ holds for the same site's next workbook too.
-        Assert.That(Check(dir, {"b.xls", "b.xls"}, answer("いいえ")), [Is].EqualTo({"－|||登録しませんでした", "－|||登録しませんでした"}))
+        Assert.That(CheckFiles(0, dir, {"b.xls", "b.xls"}, answer("いいえ")), [Is].EqualTo({"－|||登録しませんでした", "－|||登録しませんでした"}))
         Assert.That(shown, [Is].EqualTo("0112345670001北海道札幌土木2345670"))
         Assert.That(Column(dir, "select ROSENMEI from G_箇所別１ order by KANRINO"), [Is].EqualTo({"国道5号", "国道7号"}))
         Assert.That(Column(dir, "select FILE_PATH from T_登録ファイル order by KANRINO"), [Is].EqualTo({"0112345670001\a.xls", "0112345670003\c.xls"}))
-        Assert.That(Check(dir, {"b.xls", "c.xls"}, answer("登録を中止")), [Is].EqualTo({"－|||登録を中止しました"}))
-        Assert.That(Check(dir, {"b.xls"}, answer("はい")), [Is].EqualTo({"－|||上書きしました"}))
+        Assert.That(CheckFiles(0, dir, {"b.xls", "c.xls"}, answer("登録を中止")), [Is].EqualTo({"－|||登録を中止しました"}))
+        Assert.That(CheckFiles(0, dir, {"b.xls"}, answer("はい")), [Is].EqualTo({"－|||上書きしました"}))
         Assert.That(Column(dir, "select ROSENMEI from G_箇所別１ order by KANRINO"), [Is].EqualTo({"国道6号", "国道7号"}))
         Assert.That(Column(dir, "select FILE_PATH from T_登録ファイル order by KANRINO"), [Is].EqualTo({"0112345670001\b.xls", "0112345670003\c.xls"}))
     End Sub

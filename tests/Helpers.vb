@@ -33,6 +33,35 @@ Module Helpers
         End Using
     End Sub
 
+    ' The sheets of a 様式 workbook for a site of 落石崩壊.
+    Public Function Site(ByVal kanriNo As String, ByVal rosenmei As String) As Object()
+        Return {"箇所別", New Object() {"KANRINO", kanriNo, "KIKAN_N", "北海道", "KIKAN_N2", "札幌土木", "ROSENMEI", rosenmei, "IDO3", 12.5},
+                "安定度調査", New Object() {"RENBAN", 1, "SOUGO", 55},
+                "被災履歴", New Object() {"RENBAN", 1, "SAIGAISYU", "落石"}}
+    End Function
+
+    ' F_チェック中 run in mode kind on the files as 参照 lists them; its rows from
+    ' シート名 (or KIKAN_N) on.
+    Public Function CheckFiles(ByVal kind As Integer, ByVal folder As String, ByVal files() As String, ParamArray answers() As Func(Of Form, Action)) As List(Of String)
+        Dim owner As New F_チェックファイルパス
+        iRegKind = kind
+        owner.Show()
+        For Each file As String In files
+            owner.様式リスト.Items.Add(folder).SubItems.Add(file)
+        Next
+        Using d As New Dialogs(answers), f As New F_チェック中
+            f.ShowDialog(owner)
+        End Using
+        owner.Close()
+        Dim rows As New List(Of String)
+        For i As Integer = 0 To files.Length - 1
+            For j As Integer = 0 To iErr_idx_Max
+                If aErrMsg(i)(j, 0) <> "" Then rows.Add(String.Join("|", Enumerable.Range(2, 4 + kind).Select(Function(k) aErrMsg(i)(j, k))))
+            Next
+        Next
+        Return rows
+    End Function
+
     Public Function Db(ByVal dir As String) As String
         Return IO.Path.Combine(dir, sDBName)
     End Function
