@@ -7,12 +7,14 @@ Module Helpers
     ' The folder of part.exe, which holds the blank database.
     Public ReadOnly AppDir As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c)
 
-    ' A new data folder holding the blank database, set as the program's sRegPath.
+    ' A new data folder holding the blank database, set as the program's sRegPath (and sMyDir set
+    ' as its start sets it).
     Public Function NewDataFolder() As String
         Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "bousai-" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(dir)
         IO.File.Copy(IO.Path.Combine(AppDir, sDBName), IO.Path.Combine(dir, sDBName))
         sRegPath = dir
+        sMyDir = AppDir
         Return dir
     End Function
 
