@@ -37,7 +37,7 @@ Module Helpers
 
     ' The sheets of a 様式 workbook for a site of 落石崩壊.
     Public Function Site(ByVal kanriNo As String, ByVal rosenmei As String) As Object()
-        Return {"箇所別", New Object() {"KANRINO", kanriNo, "KIKAN_N", "北海道", "KIKAN_N2", "札幌土木", "ROSENMEI", rosenmei, "IDO3", 12.5},
+        Return {"箇所別", New Object() {"KANRINO", kanriNo, "KIKAN_N", "北海道", "KIKAN_N2", "札幌土木", "ROSENMEI", rosenmei, "IDO3", 12.5, "H18HYOUKA", "要対策"},
                 "安定度調査", New Object() {"RENBAN", 1, "SOUGO", 55},
                 "被災履歴", New Object() {"RENBAN", 1, "SAIGAISYU", "落石"}}
     End Function
