@@ -23,7 +23,7 @@ Partial Public Class F_全件集計
 
     Private Sub 集計種別について_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
         MsgBox("登録されているすべての箇所を、災害種別とＨ１８評価ごとに集計します。" & vbCrLf & _
-            "道路種別を選ぶと、管理番号の３桁目がその道路種別の箇所だけを集計します。" & vbCrLf & vbCrLf & _
+            "道路種別を選ぶと、管理番号の３桁目がその種別のコードである箇所だけを集計します。" & vbCrLf & vbCrLf & _
             "1：都道府県（政令指定都市）" & vbCrLf & "2：直轄国道" & vbCrLf & "3：各日本高速道路株式会社（旧JH）" & vbCrLf & _
             "4：本州四国連絡高速株式会社" & vbCrLf & "5：都市高速道路", MsgBoxStyle.Information)
     End Sub
