@@ -58,7 +58,8 @@ Module Helpers
         Dim rows As New List(Of String)
         For i As Integer = 0 To files.Length - 1
             For j As Integer = 0 To iErr_idx_Max
-                If aErrMsg(i)(j, 0) <> "" Then rows.Add(String.Join("|", Enumerable.Range(2, 4 + kind).Select(Function(k) aErrMsg(i)(j, k))))
+                Dim row(,) As String = aErrMsg(i), line As Integer = j
+                If row(line, 0) <> "" Then rows.Add(String.Join("|", Enumerable.Range(2, 4 + kind).Select(Function(k) row(line, k))))
             Next
         Next
         Return rows
