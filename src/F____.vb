@@ -59,7 +59,7 @@ Public Class F_メイン
             ' because every path below appends "\" itself.
             sRegPath = LineInput(sSX)
             '▼2009.07.14追加
-            If Mid(sRegPath, Len(sRegPath), 1) = "\" Then sRegPath = Mid(sRegPath, 1, Len(sRegPath) - 1)
+            If Strings.Right(sRegPath, 1) = "\" Then sRegPath = Mid(sRegPath, 1, Len(sRegPath) - 1)
             '▲2009.07.14追加
 
             sArray(0) = sSX
