@@ -52,6 +52,9 @@ Partial Module Mod_DB
         End Try
 
         objRs = Nothing
+        If (objDB.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then
+            objDB.Close()
+        End If
         objDB = Nothing
 
     End Function
