@@ -262,7 +262,7 @@ Partial Module Mod_DB
                         GoTo Set_DB_End_
                     End If
 
-                ElseIf Mid(Mod_DB_Public.K_KANRINO, 1, 2) = "08" Then
+                ElseIf Mid(Mod_DB_Public.H_KANRINO(i), 1, 2) = "08" Then
 
                     adRet = Set_DB_Yousiki("G_被災２", i)
                     If adRet = 0 Then
