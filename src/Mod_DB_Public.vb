@@ -336,6 +336,7 @@ Module Mod_DB_Public
 		K_DS = 0
 		K_KIJUNITI = vbNullString
 		K_TAIOKBN = 0
+		K_RIYUU = vbNullString
 		K_OTHER = 0
 		K_DAICYOSA = vbNullString
 		K_KYACYOSA = vbNullString
