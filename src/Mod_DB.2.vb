@@ -41,17 +41,21 @@ Partial Module Mod_DB
         DB_DATA.Open(sQuery)
 
         Try
-            ' The lookup matches on KANRINO only, even for the per-item tables that also carry
-            ' RENBAN. If several rows share the number, the first row the recordset returns is the
-            ' one that gets overwritten. Doubling single quotes keeps a number that contains an
-            ' apostrophe inside the string literal. The table name is inserted as given.
+            ' The lookup matches on KANRINO; for the per-item tables (val is the item's index) the
+            ' row of that item's RENBAN is sought below. Doubling single quotes keeps a number that
+            ' contains an apostrophe inside the string literal. The table name is inserted as given.
             sQuery = "select * from " & sTableName & " where KANRINO = '" & Replace(K_KANRINO, "'", "''") & "';"
             ' AddNew and Update need an updatable cursor, which this keyset cursor with optimistic
             ' locking provides. With optimistic locking, the row is locked only while RS.Update
             ' runs.
             RS.Open(sQuery, DB_DATA, ADODB.CursorTypeEnum.adOpenKeyset, ADODB.LockTypeEnum.adLockOptimistic)
+            If TypeOf val Is Integer Then
+                Do Until RS.EOF OrElse RS.Fields("RENBAN").Value = If(Mid(sTableName, 1, 4) = "G_被災", H_RENBAN(val), A_RENBAN(val))
+                    RS.MoveNext()
+                Loop
+            End If
 
-            ' EOF right after Open means no row has this KANRINO. A new row is then added and 1 is
+            ' EOF here means no row has this KANRINO (and RENBAN). A new row is then added and 1 is
             ' returned, whatever iUwagaki holds.
             If RS.EOF = True Then
                 'レコードが無ければ新規入力

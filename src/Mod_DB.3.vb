@@ -59,15 +59,12 @@ Partial Module Mod_DB
                 'レコードセットを開き編集可能に設定
                 RS.Open(SQL(I), CN, 1, 3)
 
-                ' EOF right after opening means this table has no row for the key, so nothing is
-                ' deleted.
-                If RS.EOF Then
-                Else
-                    ' Option 1 affects only the current row, so at most one row per table is
-                    ' removed for this key.
+                ' Option 1 affects only the current row, so each row of the key is deleted in turn.
+                Do Until RS.EOF
                     RS.Delete(1)
                     RS.Update()
-                End If
+                    RS.MoveNext()
+                Loop
 
                 ' The same Recordset object is reopened on the next pass, so it has to be closed
                 ' first.

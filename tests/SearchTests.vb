@@ -107,6 +107,8 @@ Public Class SearchTests
     <Test>
     Public Sub DeletionRemovesTheSelectedSiteFromEveryTable()
         Dim dir As String = ThreeSites()
+        MakeWorkbook(dir & "-books/d.xls", "箇所別", New Object() {"KANRINO", "0112345670001"}, "安定度調査", New Object() {"RENBAN", 2})
+        CheckFiles(0, dir & "-books", {"d.xls"}, Dialogs.Answer(Of F_上書き確認)(Sub(o) Dialogs.Click(o, "はい")))
         Dim f As F_検索 = Open(2)
         f.検索.PerformClick()
         f.検索結果.Items(0).Selected = True
