@@ -329,6 +329,8 @@ Partial Module Mod_DB
                         .Fields("H18HYOUTEN").Value = K_H18HYOUTEN
                         .Fields("H18HYOUKA").Value = K_H18HYOUKA
                         .Fields("RIYUU").Value = K_RIYUU
+                        .Fields("SAIGAIGS").Value = K_SAIGAIGS
+                        .Fields("SAIGAINR").Value = K_SAIGAINR
                         .Fields("SAIGAIKB").Value = K_SAIGAIKB
                         .Fields("SAIGAIGS2").Value = K_SAIGAIGS2
                         .Fields("SAIGAINR2").Value = K_SAIGAINR2

@@ -364,6 +364,8 @@ Partial Module Mod_DB
                                 .Fields("RIYUU").Value = rsADO1.Fields("RIYUU").Value
 
                                 '被災履歴
+                                .Fields("SAIGAIGS").Value = rsADO1.Fields("SAIGAIGS").Value
+                                .Fields("SAIGAINR").Value = rsADO1.Fields("SAIGAINR").Value
                                 .Fields("SAIGAIKB").Value = rsADO1.Fields("SAIGAIKB").Value
 
                                 .Fields("SAIGAIGS2").Value = rsADO1.Fields("SAIGAIGS2").Value

@@ -62,6 +62,19 @@ Public Class CheckTests
     End Sub
 
     <Test>
+    Public Sub EachWorkbookWritesItsOwnValuesAndItems()
+        Dim dir As String = NewDataFolder()
+        MakeWorkbook(IO.Path.Combine(dir, "a.xls"), "箇所別", New Object() {"KANRINO", "0822222220001", "RIYUU", "洗掘", "SAIGAIGS", "H10", "SAIGAINR", "洪水"}, "安定度調査", New Object() {"RENBAN", 1, "C1", 2})
+        MakeWorkbook(IO.Path.Combine(dir, "b.xls"), "箇所別", New Object() {"KANRINO", "0822222220002"})
+        MakeWorkbook(IO.Path.Combine(dir, "c.xls"), "箇所別", New Object() {"KANRINO", "0822222220001"}, "安定度調査", New Object() {"RENBAN", 2, "C1", 3})
+        CheckFiles(0, dir, {"a.xls", "b.xls"})
+        Assert.That(Column(dir, "select KANRINO || ':' || ifnull(RIYUU, '') || ifnull(SAIGAIGS, '') || ifnull(SAIGAINR, '') from G_箇所別２"), [Is].EqualTo({"0822222220001:洗掘H10洪水", "0822222220002:"}))
+        ' A second 安定度調査 item of the site is added beside the first.
+        CheckFiles(0, dir, {"c.xls"}, Dialogs.Answer(Of F_上書き確認)(Sub(f) Dialogs.Click(f, "はい")))
+        Assert.That(Column(dir, "select RENBAN || ':' || C1 from G_橋梁基礎 order by RENBAN"), [Is].EqualTo({"1:2", "2:3"}))
+    End Sub
+
+    <Test>
     Public Sub AnAnsweredSiteIsOverwrittenSkippedOrStopped()
         Dim dir As String = NewDataFolder()
         MakeWorkbook(IO.Path.Combine(dir, "a.xls"), Site("0112345670001", "国道5号"))

@@ -7,7 +7,7 @@ Public Class MergeTests
         Dim books As String = source & "-books"
         IO.Directory.CreateDirectory(books)
         MakeWorkbook(IO.Path.Combine(books, "a.xls"), Site("0112345670001", "国道5号"))
-        MakeWorkbook(IO.Path.Combine(books, "b.xls"), "箇所別", New Object() {"KANRINO", "0822222220002", "KIKAN_N", "青森県", "KIKAN_N2", "弘前事務所"},
+        MakeWorkbook(IO.Path.Combine(books, "b.xls"), "箇所別", New Object() {"KANRINO", "0822222220002", "KIKAN_N", "青森県", "KIKAN_N2", "弘前事務所", "SAIGAIGS", "H10", "SAIGAINR", "洪水"},
                      "安定度調査", New Object() {"RENBAN", 1, "C1", 2})
         Assert.That(CheckFiles(0, books, {"a.xls", "b.xls"}), [Is].EqualTo({"－|||登録しました", "－|||登録しました"}))
         Return source
@@ -19,7 +19,7 @@ Public Class MergeTests
         Dim dest As String = NewDataFolder()
         Assert.That(CheckFiles(1, source, {sDBName}), [Is].EqualTo({"北海道|札幌土木|2345670|0112345670001|統合しました", "青森県|弘前事務所|2222220|0822222220002|統合しました"}))
         Assert.That(iOKCnt, [Is].EqualTo(2))
-        Assert.That(Column(dest, "select ROSENMEI from G_箇所別１ union all select KIKAN_N2 from G_箇所別２"), [Is].EqualTo({"国道5号", "弘前事務所"}))
+        Assert.That(Column(dest, "select ROSENMEI from G_箇所別１ union all select KIKAN_N2 || SAIGAIGS || SAIGAINR from G_箇所別２"), [Is].EqualTo({"国道5号", "弘前事務所H10洪水"}))
         Assert.That(Column(dest, "select SOUGO || '' from G_落石崩壊 union all select C1 from G_橋梁基礎 union all select SAIGAISYU from G_被災１"), [Is].EqualTo({"55", "2", "落石"}))
         Assert.That(Column(dest, "select REG_PATH || '|' || FILE_PATH from T_登録ファイル"), [Is].EqualTo({dest & "|0112345670001\a.xls", dest & "|0822222220002\b.xls"}))
         Assert.That(IO.File.Exists(IO.Path.Combine(dest, "0822222220002", "b.xls")))
