@@ -143,7 +143,7 @@ Partial Module Mod_DB
                             If Mod_Public.iUwagaki = 4 Or Mod_Public.iUwagaki = 5 Then
                                 ' Choices 4 and 5 jump past the field copy and Update, so the
                                 ' existing destination row is left untouched. rsADO2 is still
-                                ' closed at conti. Only 5 ends the loop below.
+                                ' closed at conti, and both end the loop below.
                                 GoTo conti
                             End If
                         End If
@@ -859,9 +859,7 @@ conti:
                     rsADO2.Close()
 
                     '未入力 or キャンセルの場合は中断する
-                    If intGr = 5 Then
-                        ' A value of 4 does not end the loop; the next source row is still
-                        ' processed.
+                    If intGr = 4 Or intGr = 5 Then
                         Exit Do
                     End If
 
