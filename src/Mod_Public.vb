@@ -120,7 +120,7 @@ Module Mod_Public
                 If (dir = sRegPath) Then
                     '雛形フォルダは取り除く
                 Else
-                    CopyDirectory(dir, destDirName & System.IO.Path.GetFileName(dir))
+                    If CopyDirectory(dir, destDirName & System.IO.Path.GetFileName(dir)) = False Then res = False
                 End If
             Next dir
 

@@ -50,18 +50,27 @@ Public Class StartTests
     Public Sub MovingToAnotherFolderCopiesTheDataAndRewritesItsPaths()
         Dim oldDir As String = NewDataFolder()
         Assert.That(Set_DB_TFile(Db(oldDir), "0110000001", oldDir, "0110000001\a.xls"), [Is].EqualTo(1))
+        IO.Directory.CreateDirectory(IO.Path.Combine(oldDir, "0110000001"))
+        IO.File.WriteAllText(IO.Path.Combine(oldDir, "0110000001", "a.xls"), "a")
         IO.File.WriteAllText(IniPath, oldDir)
         Dim main As F_メイン = Start()
+        ' A folder holding a file where the workbook's folder must go can't take the data.
+        Dim blocked As String = oldDir & "-blocked"
+        IO.Directory.CreateDirectory(blocked)
+        IO.File.WriteAllText(IO.Path.Combine(blocked, "0110000001"), "")
         Dim newDir As String = oldDir & "-new"
         IO.Directory.CreateDirectory(newDir)
         Using d As New Dialogs(Dialogs.Answer(Of F_データ保存先設定)(Sub(f)
-                                                                   f.保存先.Text = newDir
+                                                                   f.保存先.Text = blocked
                                                                    f.コピーする.Checked = True
+                                                                   f.OK.PerformClick()
+                                                                   f.保存先.Text = newDir
                                                                    f.OK.PerformClick()
                                                                End Sub))
             main.データ保存先設定.PerformClick()
-            Assert.That(d.Messages, [Is].EqualTo({"ファイルのコピーが完了しました。"}))
+            Assert.That(d.Messages, [Is].EqualTo({"すべてのファイルをコピーすることができませんでした。" & vbNewLine & "Windowsを再起動するか、開いているファイルがあれば閉じてください。", "ファイルのコピーが完了しました。"}))
         End Using
+        Assert.That(IO.File.ReadAllText(IO.Path.Combine(newDir, "0110000001", "a.xls")), [Is].EqualTo("a"))
         Assert.That(Column(newDir, "select REG_PATH from T_登録ファイル"), [Is].EqualTo({newDir}))
         Assert.That(IO.Directory.Exists(IO.Path.Combine(newDir, "Temp")))
         Assert.That(IO.File.ReadAllLines(IniPath), [Is].EqualTo({newDir}))
