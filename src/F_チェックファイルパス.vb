@@ -138,11 +138,10 @@ Public Class F_チェックファイルパス
 
     Private Sub リストから削除_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles リストから削除.Click
         'リストから削除
-        Dim MsgStr As Integer
-        MsgStr = MsgBox("選択したファイルをリストから削除してよろしいですか？", vbQuestion + vbOKCancel)
+        Dim iRet As Integer
+        iRet = MsgBox("選択したファイルをリストから削除してよろしいですか？", vbQuestion + vbOKCancel)
 
-        ' MsgBox returns 1 for OK.
-        If MsgStr = 1 Then
+        If iRet = MsgBoxResult.Ok Then
             For Each ite As ListViewItem In 様式リスト.SelectedItems
                 様式リスト.Items.RemoveAt(ite.Index)
             Next

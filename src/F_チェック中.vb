@@ -149,7 +149,7 @@ Public Class F_チェック中
 
         objDB.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & sourceDB & ";Jet OLEDB:Engine Type=5;")
         For Each sTable In {"G_箇所別１", "G_箇所別２"}
-            objRs.Open("select KANRINO, KIKAN_N, KIKAN_N2 from " & sTable, objDB, 1, 3)
+            objRs.Open("select KANRINO, KIKAN_N, KIKAN_N2 from " & sTable, objDB, ADODB.CursorTypeEnum.adOpenKeyset, ADODB.LockTypeEnum.adLockOptimistic)
             Do Until objRs.EOF
                 aSites.Add({sTable, objRs.Fields("KANRINO").Value & "", objRs.Fields("KIKAN_N").Value & "", objRs.Fields("KIKAN_N2").Value & ""})
                 objRs.MoveNext()

@@ -22,8 +22,8 @@ Public Class F_上書き確認
             Me.Close()
         ElseIf iRegKind = 1 Then
             Dim ans As Integer = MsgBox("本当によろしいですか？", MsgBoxStyle.OkCancel + MsgBoxStyle.Exclamation)
-            ' MsgBox returns 1 for OK; Cancel keeps the dialog open.
-            If ans = 1 Then
+            ' Cancel keeps the dialog open.
+            If ans = MsgBoxResult.Ok Then
                 iUwagaki = 2
                 Me.Close()
             End If
@@ -36,7 +36,7 @@ Public Class F_上書き確認
             Me.Close()
         ElseIf iRegKind = 1 Then
             Dim ans As Integer = MsgBox("本当によろしいですか？", MsgBoxStyle.OkCancel + MsgBoxStyle.Exclamation)
-            If ans = 1 Then
+            If ans = MsgBoxResult.Ok Then
                 iUwagaki = 3
                 Me.Close()
             End If

@@ -57,7 +57,7 @@ Partial Module Mod_DB
             '主処理
             For I = 0 To 13
                 'レコードセットを開き編集可能に設定
-                RS.Open(SQL(I), CN, 1, 3)
+                RS.Open(SQL(I), CN, ADODB.CursorTypeEnum.adOpenKeyset, ADODB.LockTypeEnum.adLockOptimistic)
 
                 ' Option 1 affects only the current row, so each row of the key is deleted in turn.
                 Do Until RS.EOF
@@ -112,7 +112,7 @@ Partial Module Mod_DB
             strSql = "select * from T_登録ファイル where KANRINO = '" & Replace(CStr(kanriNo & ""), "'", "''") & "';"
 
             'レコードセットを開き編集可能に設定
-            RS.Open(strSql, CN, 1, 3)
+            RS.Open(strSql, CN, ADODB.CursorTypeEnum.adOpenKeyset, ADODB.LockTypeEnum.adLockOptimistic)
 
             If RS.EOF Then
 

@@ -22,9 +22,7 @@ Partial Module Mod_DB
 
             sSelect = "select 接続確認, 接続日時 from T_接続確認"
             With objRs
-                ' Cursor type 1 (keyset) with lock type 3 (optimistic) makes the recordset
-                ' updatable, which AddNew and Update below need.
-                .Open(sSelect, objDB, 1, 3)
+                .Open(sSelect, objDB, ADODB.CursorTypeEnum.adOpenKeyset, ADODB.LockTypeEnum.adLockOptimistic)
 
                 If .EOF Then        'レコードが無かったら
                     With objRs       '新規作成
@@ -81,7 +79,7 @@ Partial Module Mod_DB
         Try
             sSelect = "select * from T_登録ファイル;"
             With objRs
-                .Open(sSelect, objDB, 1, 3)
+                .Open(sSelect, objDB, ADODB.CursorTypeEnum.adOpenKeyset, ADODB.LockTypeEnum.adLockOptimistic)
 
                 ' Every row of T_登録ファイル is overwritten with the same path and time, and an empty
                 ' table gets nothing written.
