@@ -125,15 +125,15 @@ Public Class F_チェックファイルパス
 
     End Sub
 
-    Private Sub チェック開始_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 開始.Click
+    Private Sub 開始_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 開始.Click
         Dim F_チェック中 As New F_チェック中
         F_チェック中.ShowDialog(Me)
         F_チェック中.Dispose()
         Me.Close()
 
-        Dim F_Frm08Err As New F_エラーリスト
-        F_Frm08Err.ShowDialog(Me)
-        F_Frm08Err.Dispose()
+        Dim F_エラー As New F_エラーリスト
+        F_エラー.ShowDialog(Me)
+        F_エラー.Dispose()
     End Sub
 
     Private Sub リストから削除_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles リストから削除.Click

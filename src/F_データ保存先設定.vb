@@ -117,7 +117,7 @@ Public Class F_データ保存先設定
         Me.Close()
     End Sub
 
-    Private Sub F_設定_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub F_データ保存先設定_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If sRegPath = "" Then
         Else
             保存先.Text = sRegPath

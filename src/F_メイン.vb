@@ -46,25 +46,22 @@ Public Class F_メイン
     End Sub
 
     Private Sub F_メイン_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim sArray(0) As Integer
-        Dim sSX As Integer = FreeFile()
+        Dim iFile As Integer = FreeFile()
         Dim myStr As String = System.Reflection.Assembly.GetExecutingAssembly.Location
         Dim myFI As New System.IO.FileInfo(myStr)
 
         sMyDir = myFI.DirectoryName
 
         If File.Exists(sMyDir & "\" & sIniName) = True Then
-            FileOpen(sSX, sMyDir & "\" & sIniName, OpenMode.Input)
+            FileOpen(iFile, sMyDir & "\" & sIniName, OpenMode.Input)
             ' The first line of the settings file is the data folder; a trailing "\" is dropped
             ' because every path below appends "\" itself.
-            sRegPath = LineInput(sSX)
+            sRegPath = LineInput(iFile)
             '▼2009.07.14追加
             If Strings.Right(sRegPath, 1) = "\" Then sRegPath = Mid(sRegPath, 1, Len(sRegPath) - 1)
             '▲2009.07.14追加
 
-            sArray(0) = sSX
-            ' The file number is passed in an array to close only this file.
-            FileClose(sArray)
+            FileClose(iFile)
 
             If Directory.Exists(sRegPath) = True Then
                 ' A failed check here only warns; each button checks the database again before

@@ -211,7 +211,7 @@ Partial Module Mod_DB
         Dim newfile As String       '圧縮ＤＢファイル
         Dim je As JRO.JetEngine
         Dim aFile As System.IO.FileInfo
-        Dim SouceDB As String
+        Dim SourceDB As String
         Dim DestinationDB As String
 
         'DBファイルのパス・ファイル名を取得
@@ -229,11 +229,11 @@ Partial Module Mod_DB
             '旧マスターＤＢ圧縮処理
             'データベース圧縮処理(JetEngineのcompactDatabase()メソッドを利用します。)
             je = New JRO.JetEngine
-            SouceDB = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & oldfile
+            SourceDB = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & oldfile
             DestinationDB = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & newfile
             ' Jet compacts only a database no one holds open. The helpers in this module close
             ' their connections before returning.
-            je.CompactDatabase(SouceDB, DestinationDB)
+            je.CompactDatabase(SourceDB, DestinationDB)
 
             'バックアップファイルの名称を決定
             bakfile = sRegPath & "\" & Mid(sDBName, 1, InStr(sDBName, ".") - 1) & "_bak.mdb"

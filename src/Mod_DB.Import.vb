@@ -27,7 +27,7 @@ Partial Module Mod_DB
 
         ' A new dialog is created per call; the KANRINO_wk assignment below keeps it from being
         ' shown more than once.
-        Dim F_G_HANTEISOUSA_S As New F_上書き確認
+        Dim F_上書き As New F_上書き確認
 
         Dim intGr As Integer = 0
 
@@ -127,8 +127,8 @@ Partial Module Mod_DB
                             ' disposed right after. To ask again for the same site, the caller has
                             ' to change KANRINO_wk first.
                             Mod_Public.KANRINO_wk = sourceKanriNo '新しい管理No. の時
-                            F_G_HANTEISOUSA_S.ShowDialog()
-                            F_G_HANTEISOUSA_S.Dispose()
+                            F_上書き.ShowDialog()
+                            F_上書き.Dispose()
 
                             '全てに「上書き無し」が選択されている時
                             If Mod_Public.iUwagaki = 3 Then

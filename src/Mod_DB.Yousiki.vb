@@ -31,7 +31,7 @@ Partial Module Mod_DB
         w_sw = 0
 
         '上書き確認用フォーム
-        Dim WHIDOU As New F_上書き確認
+        Dim F_上書き As New F_上書き確認
 
         'OLEDBオープン
         sQuery = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & sRegPath & "\" & sDBName & ";Jet OLEDB:Engine Type=5;"
@@ -86,10 +86,10 @@ Partial Module Mod_DB
                     KANRINO_wk = K_KANRINO
                     ' The user's choice is read from iUwagaki after the dialog returns. 3 means
                     ' overwrite, and 4 or 5 stop without writing.
-                    WHIDOU.ShowDialog()
+                    F_上書き.ShowDialog()
                     ' A form shown with ShowDialog is not disposed when it closes, so it is
                     ' released here.
-                    WHIDOU.Dispose()
+                    F_上書き.Dispose()
                     '　　2003/9/17　上書き追加（修正）
                     If iUwagaki = 3 Then
                         ' ３ ・・・　上書き　

@@ -9,16 +9,16 @@ Partial Module Mod_DB
         Dim objDB As New ADODB.Connection
         Dim objRs As New ADODB.Recordset
 
-        Dim strDBNmae As String
+        Dim strCnn As String
         Dim sSelect As String
 
         ' Any exception while opening or writing is caught and skipped, so the result stays False.
         Chk_DB = False
 
-        strDBNmae = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & sRegPath & "" & "\" & sDBName & ";Jet OLEDB:Engine Type=5;"
+        strCnn = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & sRegPath & "\" & sDBName & ";Jet OLEDB:Engine Type=5;"
 
         Try
-            objDB.Open(strDBNmae)   'DBファイルのパスを指定
+            objDB.Open(strCnn)   'DBファイルのパスを指定
 
             sSelect = "select 接続確認, 接続日時 from T_接続確認"
             With objRs
@@ -65,16 +65,16 @@ Partial Module Mod_DB
         Dim objDB As New ADODB.Connection
         Dim objRs As New ADODB.Recordset
 
-        Dim strDBNmae As String
+        Dim strCnn As String
         Dim sSelect As String
 
         '---------------------------------------------------
         'T_登録ファイルテーブルにDBファイルのパス書き込み
         '---------------------------------------------------
-        strDBNmae = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + sRegPath & "\" & sDBName + ";" + "Jet OLEDB:Engine Type=5;"
+        strCnn = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + sRegPath & "\" & sDBName + ";" + "Jet OLEDB:Engine Type=5;"
         ' This open is outside the Try, so a bad path throws to the caller instead of being
         ' ignored.
-        objDB.Open(strDBNmae)
+        objDB.Open(strCnn)
 
         Try
             sSelect = "select * from T_登録ファイル;"
