@@ -8,7 +8,7 @@ Partial Module Mod_DB
     '    ：sourceKanriNo   I   コピー元 管理No.
     '    ：nFlg            I   登録区分 True:上書き False:上書きなし
     '    ：orgPath         I   コピー元画像ファイルパス
-    '戻値：1:新規登録、2:上書き無し、4,5:中断、6:データなし、0:その他
+    '戻値：1:新規登録、2:上書き、4,5:中断、6:データなし、0:その他
     '----------------------------------------------------------------------------------------------------
     Public Function Import_Table(ByVal sourceDB, ByVal destDB, ByVal sTableName, ByVal sourceKanriNo, ByVal nFlg, ByVal orgPath) As Object
 
@@ -108,7 +108,7 @@ Partial Module Mod_DB
 
                         '該当データあり
                         If Mod_Public.iUwagaki = 3 Then
-                            '全てに「上書き無し」が選択されている時
+                            '全てに「上書き」が選択されている時
                             intGr = 2
 
                         ElseIf Mod_Public.KANRINO_wk = sourceKanriNo Then
@@ -130,7 +130,7 @@ Partial Module Mod_DB
                             F_上書き.ShowDialog()
                             F_上書き.Dispose()
 
-                            '全てに「上書き無し」が選択されている時
+                            '全てに「上書き」が選択されている時
                             If Mod_Public.iUwagaki = 3 Then
                                 intGr = 2
                             Else
