@@ -198,7 +198,7 @@ Public Class F_エラーリスト
                 ' Code page 932 is Shift_JIS. False overwrites an existing file.
                 text = My.Computer.FileSystem.OpenTextFileWriter(ofd.FileName, False, Encoding.GetEncoding(932))
             Catch ex As Exception
-                Dim msg As Integer = MsgBox("ファイルを保存できませんでした。", MsgBoxStyle.Critical)
+                MsgBox("ファイルを保存できませんでした。", MsgBoxStyle.Critical)
                 Me.Cursor = System.Windows.Forms.Cursors.Default
                 ofd.Dispose()
                 Exit Sub
@@ -274,8 +274,7 @@ Public Class F_エラーリスト
 
             text.Close()
 
-            Dim msg2 As Integer
-            msg2 = MsgBox("保存しました。", MsgBoxStyle.Information)
+            MsgBox("保存しました。", MsgBoxStyle.Information)
 
             Me.Cursor = System.Windows.Forms.Cursors.Default
 

@@ -15,8 +15,7 @@ Public Class F_データ管理
             fc.ShowDialog()
             fc.Dispose()
         Else
-            Dim iRet As Integer
-            iRet = MsgBox("データベースの接続に失敗しました。", MsgBoxStyle.Critical)
+            MsgBox("データベースの接続に失敗しました。", MsgBoxStyle.Critical)
         End If
     End Sub
 
@@ -29,8 +28,7 @@ Public Class F_データ管理
             fs.ShowDialog()
             fs.Dispose()
         Else
-            Dim iRet As Integer
-            iRet = MsgBox("データベースの接続に失敗しました。", MsgBoxStyle.Critical)
+            MsgBox("データベースの接続に失敗しました。", MsgBoxStyle.Critical)
         End If
     End Sub
 
@@ -41,8 +39,7 @@ Public Class F_データ管理
             fs.ShowDialog()
             fs.Dispose()
         Else
-            Dim iRet As Integer
-            iRet = MsgBox("データベースの接続に失敗しました。", MsgBoxStyle.Critical)
+            MsgBox("データベースの接続に失敗しました。", MsgBoxStyle.Critical)
         End If
     End Sub
 

@@ -1,6 +1,5 @@
 Option Strict Off
 Option Explicit On
-Imports VB = Microsoft.VisualBasic
 Imports ADODB
 Partial Module Mod_DB
 
@@ -31,7 +30,7 @@ Partial Module Mod_DB
 
             'SQL文をセット
             sSQL = "select count(*) as cnt from " & tbl & ";"
-            rs.Open((sSQL), DBAccess, CursorTypeEnum.adOpenKeyset, LockTypeEnum.adLockOptimistic)
+            rs.Open(sSQL, DBAccess, CursorTypeEnum.adOpenKeyset, LockTypeEnum.adLockOptimistic)
 
             'レコードセットから取得
             Get_TblRecCnt = rs.Fields("cnt").Value
@@ -141,7 +140,7 @@ Partial Module Mod_DB
 
             'SQL文をセット
             sSQL = "delete * from T_検索結果"
-            rs.Open((sSQL), DBAccess, CursorTypeEnum.adOpenKeyset, LockTypeEnum.adLockOptimistic)
+            rs.Open(sSQL, DBAccess, CursorTypeEnum.adOpenKeyset, LockTypeEnum.adLockOptimistic)
 
             'クローズ
             rs.Close()
@@ -181,7 +180,7 @@ Partial Module Mod_DB
             DBAccess.Open(strCnn)
 
             'SQL文をセット
-            rs.Open(("insert into T_検索結果 " & sSQL), DBAccess, CursorTypeEnum.adOpenKeyset, LockTypeEnum.adLockOptimistic)
+            rs.Open("insert into T_検索結果 " & sSQL, DBAccess, CursorTypeEnum.adOpenKeyset, LockTypeEnum.adLockOptimistic)
 
             'クローズ
             rs.Close()

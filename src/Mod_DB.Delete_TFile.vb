@@ -36,7 +36,7 @@ Partial Module Mod_DB
 
             ' Doubling single quotes keeps a key containing ' inside the SQL literal; appending ""
             ' turns Nothing into an empty key.
-            Dim sKanriNo As String = Replace(CStr(K_KANRINO & ""), "'", "''")
+            Dim sKanriNo As String = Replace(K_KANRINO & "", "'", "''")
 
             'レコードセット取得用の SQL を作成
             SQL(0) = "select * from T_登録ファイル where KANRINO = '" & sKanriNo & "';"
@@ -109,7 +109,7 @@ Partial Module Mod_DB
 
             'レコードセット取得用の SQL を作成
             Dim strSql As String
-            strSql = "select * from T_登録ファイル where KANRINO = '" & Replace(CStr(kanriNo & ""), "'", "''") & "';"
+            strSql = "select * from T_登録ファイル where KANRINO = '" & Replace(kanriNo & "", "'", "''") & "';"
 
             'レコードセットを開き編集可能に設定
             RS.Open(strSql, CN, ADODB.CursorTypeEnum.adOpenKeyset, ADODB.LockTypeEnum.adLockOptimistic)

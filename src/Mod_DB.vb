@@ -244,16 +244,15 @@ Partial Module Mod_DB
         '被災機能回復後データ書き込み
         If Mod_Public.iHisaiRirekiFlg = 0 Then
             For i = 0 To Mod_DB_Public.H_KANRINO.Length - 1
-                ' The nested Mid is the same as taking the first two characters once.
-                If Mid(Mid(Mod_DB_Public.H_KANRINO(i), 1, 2), 1, 2) = "01" _
-                    Or Mid(Mid(Mod_DB_Public.H_KANRINO(i), 1, 2), 1, 2) = "02" _
-                    Or Mid(Mid(Mod_DB_Public.H_KANRINO(i), 1, 2), 1, 2) = "03" _
-                    Or Mid(Mid(Mod_DB_Public.H_KANRINO(i), 1, 2), 1, 2) = "04" _
-                    Or Mid(Mid(Mod_DB_Public.H_KANRINO(i), 1, 2), 1, 2) = "05" _
-                    Or Mid(Mid(Mod_DB_Public.H_KANRINO(i), 1, 2), 1, 2) = "06" _
-                    Or Mid(Mid(Mod_DB_Public.H_KANRINO(i), 1, 2), 1, 2) = "07" _
-                    Or Mid(Mid(Mod_DB_Public.H_KANRINO(i), 1, 2), 1, 2) = "09" _
-                    Or Mid(Mid(Mod_DB_Public.H_KANRINO(i), 1, 2), 1, 2) = "10" Then
+                If Mid(Mod_DB_Public.H_KANRINO(i), 1, 2) = "01" _
+                    Or Mid(Mod_DB_Public.H_KANRINO(i), 1, 2) = "02" _
+                    Or Mid(Mod_DB_Public.H_KANRINO(i), 1, 2) = "03" _
+                    Or Mid(Mod_DB_Public.H_KANRINO(i), 1, 2) = "04" _
+                    Or Mid(Mod_DB_Public.H_KANRINO(i), 1, 2) = "05" _
+                    Or Mid(Mod_DB_Public.H_KANRINO(i), 1, 2) = "06" _
+                    Or Mid(Mod_DB_Public.H_KANRINO(i), 1, 2) = "07" _
+                    Or Mid(Mod_DB_Public.H_KANRINO(i), 1, 2) = "09" _
+                    Or Mid(Mod_DB_Public.H_KANRINO(i), 1, 2) = "10" Then
 
                     adRet = Set_DB_Yousiki("G_被災１", i)
                     If adRet = 0 Then
