@@ -21,30 +21,30 @@ Public Class F_チェックファイルパス
         If Me.Width < DefWidth Then
             ' The starting size is the minimum; setting it here raises Resize again, so the last
             ' width is reset first.
-            Me.Width = CInt(DefWidth)
+            Me.Width = DefWidth
             VarWidth = DefWidth
         Else
             ' Moves controls by the change since the last Resize, not since Load; for example,
             ' widening from 792 to 892 gives 100, so the list goes from 750 to 850.
             wks = Me.Width - VarWidth
-            Me.様式フォルダラベル.Width = CInt(Me.様式フォルダラベル.Width + wks)
-            Me.参照.Left = CInt(Me.参照.Left + wks)
-            Me.様式リスト.Width = CInt(Me.様式リスト.Width + wks)
-            Me.リストから削除.Left = CInt(Me.リストから削除.Left + wks)
-            Me.開始.Left = CInt(Me.開始.Left + wks)
-            Me.閉じる.Left = CInt(Me.閉じる.Left + wks)
+            Me.様式フォルダラベル.Width = Me.様式フォルダラベル.Width + wks
+            Me.参照.Left = Me.参照.Left + wks
+            Me.様式リスト.Width = Me.様式リスト.Width + wks
+            Me.リストから削除.Left = Me.リストから削除.Left + wks
+            Me.開始.Left = Me.開始.Left + wks
+            Me.閉じる.Left = Me.閉じる.Left + wks
             VarWidth = Me.Width
         End If
 
         If Me.Height < DefHeight Then
-            Me.Height = CInt(DefHeight)
+            Me.Height = DefHeight
             VarHeight = DefHeight
         Else
             hgt = Me.Height - VarHeight
-            Me.様式リスト.Height = CInt(Me.様式リスト.Height + hgt)
-            Me.リストから削除.Top = CInt(Me.リストから削除.Top + hgt)
-            Me.開始.Top = CInt(Me.開始.Top + hgt)
-            Me.閉じる.Top = CInt(Me.閉じる.Top + hgt)
+            Me.様式リスト.Height = Me.様式リスト.Height + hgt
+            Me.リストから削除.Top = Me.リストから削除.Top + hgt
+            Me.開始.Top = Me.開始.Top + hgt
+            Me.閉じる.Top = Me.閉じる.Top + hgt
             VarHeight = Me.Height
         End If
     End Sub
